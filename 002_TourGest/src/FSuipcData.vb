@@ -1,0 +1,88 @@
+Imports FSUIPC
+
+Module FSuipcData
+    Public FSConectionStatus As Object
+
+    Public TrueAirSpeed As New FSUIPC.Offset(Of Integer)(&H2B8)
+    Public Altitude As New FSUIPC.Offset(Of Long)(&H570)
+    Public verticalspeed As New FSUIPC.Offset(Of Integer)(&H30C)
+    Public Longitude As New FSUIPC.Offset(Of Long)(&H568)
+    Public Latitude As New FSUIPC.Offset(Of Long)(&H560)
+    Public aircraftused As New FSUIPC.Offset(Of String)(&H3D00, 48)
+
+
+    Public Sub FSConnect()
+        Try
+            FSUIPCConnection.Open()
+            frmMain.FsUipcStatuslbl.ForeColor = Color.White
+            frmMain.FsUipcStatuslbl.Text = " Fsuipc Connected "
+            frmMain.FsUipcStatuslbl.BackColor = Color.Green
+            FSConectionStatus = "1"
+        Catch ex As Exception
+            FSConectionStatus = "0"
+            FSUIPCConnection.Close()
+            frmMain.FsUipcStatuslbl.ForeColor = Color.White
+            frmMain.FsUipcStatuslbl.Text = " Fsuipc Disconnected "
+            frmMain.FsUipcStatuslbl.BackColor = Color.Red
+        End Try
+    End Sub
+
+    Public Sub StartTimer()
+        Try
+
+
+            If FSConectionStatus = "1" Then
+
+                FSUIPCConnection.Process()
+                frmMain.lblAircraft.Text = getairplaneused()
+
+            Else
+                FSUIPCConnection.Open()
+                FSConectionStatus = "1"
+
+            End If
+        Catch ex As Exception
+            FSConectionStatus = "0"
+            FSUIPCConnection.Close()
+        End Try
+
+    End Sub
+
+    Public Function getaltitude()
+
+        Dim altituter As Integer = CInt((Altitude.Value * 3.28084) / 4294967296)
+        Return altituter
+
+    End Function
+
+
+    Public Function getTrueAirSpeed()
+
+        Dim TrueAir As Integer = CInt(TrueAirSpeed.Value / 128)
+        Return TrueAir
+
+    End Function
+
+
+    Public Function getlatitude()
+
+        Dim latitud As Double = (Latitude.Value * 90) / 4.2957189152768E+16
+        Return latitud
+
+    End Function
+
+    Public Function getlongitude()
+
+        Dim longitudine As Double = (Longitude.Value * 360.0) / 1.8446744073709552E+19
+        Return longitudine
+
+    End Function
+
+    Public Function getairplaneused()
+
+
+        Return aircraftused.Value
+
+    End Function
+
+End Module
