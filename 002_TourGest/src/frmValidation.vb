@@ -59,7 +59,7 @@ Public Class frmValidation
             Valido = "2"
         End If
 
-        SalvaValidazione(lblPirepID.Text, lblPilota.Text, lblAircraft.Text, lblFltNumTour.Text, lblDepTour.Text, lblArrTour.Text, Valido, My.Settings.PilotID, txtNote.Text)
+        ValidaPirep(lblPirepID.Text, lblPilota.Text, lblAircraft.Text, lblFltNumTour.Text, lblDepTour.Text, lblArrTour.Text, Valido, My.Settings.PilotID, txtNote.Text)
         dbGridPirep.Rows.Clear()
         getPireps()
         dbGridPirep.Refresh()
