@@ -23,7 +23,9 @@ server=$!
 sim=
 rm -f "$FSUIPC_MEMORY"
 if [ "$2" != "nosim" ]; then
-  (cd "$root/bin" && exec mono Prepar3D.exe ${2:+"$(realpath "$OLDPWD/$2" 2>/dev/null || echo "$2")"}) &
+  # Mono names a process after its runtime's file, so the runtime runs as a copy named Prepar3D.
+  cp "$(readlink -f "$(command -v mono)")" "$state/Prepar3D"
+  (cd "$root/bin" && exec "$state/Prepar3D" Prepar3D.exe ${2:+"$(realpath "$OLDPWD/$2" 2>/dev/null || echo "$2")"}) &
   sim=$!
 fi
 trap 'kill $server $sim 2>/dev/null; rm -f "$FSUIPC_MEMORY"' EXIT
