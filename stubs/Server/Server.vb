@@ -57,7 +57,7 @@ Module Server
                 Dim body As Byte() = Encoding.UTF8.GetBytes(If(answer, ""))
                 Dim status As String = If(answer Is Nothing, "404 Not Found", "200 OK")
                 Send(stream, "HTTP/1.1 " & status & vbCrLf & "Content-Type: text/plain" & vbCrLf &
-                     "Content-Length: " & body.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
+                     "Content-Length: " & body.Length & vbCrLf & "Connection: close" & vbCrLf & "Proxy-Connection: close" & vbCrLf & vbCrLf)
                 stream.Write(body, 0, body.Length)
                 stream.Flush()
             End Using
