@@ -17,6 +17,8 @@ if [ ! -f "$state/ivao.pfx" ]; then
   openssl pkcs12 -export -keypbe PBE-SHA1-3DES -certpbe PBE-SHA1-3DES -macalg sha1 -passout pass: -inkey "$state/ivao.key" -in "$state/ivao.pem" -out "$state/ivao.pfx"
   cert-sync --quiet --user "$state/ivao.pem"
 fi
+# No sound card here: ALSA's default device is the null one, so the sounds play silently.
+[ -f "$HOME/.asoundrc" ] || echo 'pcm.!default { type null }' > "$HOME/.asoundrc"
 [ "$1" = "--setup" ] && exit 0
 mono "$root/bin/Server.exe" "$port" "$root/stubs/Server/data" "$state" "$state/ivao.pfx" &
 server=$!
