@@ -43,6 +43,7 @@ Module Server
             Using client
                 Dim stream As Stream = client.GetStream()
                 Dim req As Request = ReadRequest(stream)
+                If req Is Nothing Then Exit Sub
                 If req.Method = "CONNECT" Then
                     Send(stream, "HTTP/1.1 200 Connection established" & vbCrLf & vbCrLf)
                     Dim ssl As New SslStream(stream)
@@ -85,6 +86,7 @@ Module Server
     Function ReadRequest(stream As Stream) As Request
         Dim req As New Request
         Dim first As String() = ReadLine(stream).Split(" "c)
+        If first.Length < 2 Then Return Nothing
         req.Method = first(0)
         Dim target As String = first(1)
         Do
