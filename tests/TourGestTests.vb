@@ -65,14 +65,14 @@ Public Class TourGestJobs
     Public Sub G2_SettingsSaveOnlyAMatchingPilot()
         Main.SettingsToolStripMenuItem.PerformClick()
         Dim form As frmSettings = TourGest.My.MyProject.Forms.frmSettings
-        Assert.That(form.txtPilotId.Text, [Is].EqualTo("I-ZEN1"))
-        form.txtPilotId.Text = "I-ZEN2"
+        Assert.That(form.txtCallsign.Text, [Is].EqualTo("I-ZEN1"))
+        form.txtCallsign.Text = "I-ZEN2"
         form.txtYear.Text = "1976"
-        form.btnSave.PerformClick()
+        form.btnLogin.PerformClick()
         Assert.That(Texts, Has.Member("Pilot ID or year of birth not valid"))
         Assert.That(TourGest.My.MySettings.Default.PilotID, [Is].EqualTo("I-ZEN1"))
         form.txtYear.Text = "1975"
-        form.btnSave.PerformClick()
+        form.btnLogin.PerformClick()
         Assert.That(TourGest.My.MySettings.Default.PilotID, [Is].EqualTo("I-ZEN2"))
         Assert.That(TourGest.My.MySettings.Default.YearBirth, [Is].EqualTo("1975"))
     End Sub

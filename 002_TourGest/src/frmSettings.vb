@@ -1,15 +1,15 @@
 Public Class frmSettings
 
     Private Sub frmSettings_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        txtPilotId.Text = My.Settings.PilotID
+        txtCallsign.Text = My.Settings.PilotID
         txtYear.Text = My.Settings.YearBirth
     End Sub
 
-    Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
+    Private Sub btnLogin_Click(sender As Object, e As EventArgs) Handles btnLogin.Click
         ' Saved only when the server's record matches both pilot ID and year of birth.
-        Login.getPilot(txtPilotId.Text)
-        If Pilot.PilotIcao = txtPilotId.Text And Pilot.PilotYear = txtYear.Text Then
-            My.Settings.PilotID = txtPilotId.Text
+        Login.getPilot(txtCallsign.Text)
+        If Pilot.PilotIcao = txtCallsign.Text And Pilot.PilotYear = txtYear.Text Then
+            My.Settings.PilotID = txtCallsign.Text
             My.Settings.YearBirth = txtYear.Text
             My.Settings.Save()
             Me.Close()
