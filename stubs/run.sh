@@ -19,14 +19,14 @@ if [ ! -f "$state/ivao.pfx" ]; then
 fi
 # No sound card here: ALSA's default device is the null one, so the sounds play silently.
 [ -f "$HOME/.asoundrc" ] || echo 'pcm.!default { type null }' > "$HOME/.asoundrc"
+# Mono names a process after its runtime's file, so the simulator runs on a copy named Prepar3D.
+[ -f "$state/Prepar3D" ] || cp "$(readlink -f "$(command -v mono)")" "$state/Prepar3D"
 [ "$1" = "--setup" ] && exit 0
 mono "$root/bin/Server.exe" "$port" "$root/stubs/Server/data" "$state" "$state/ivao.pfx" &
 server=$!
 sim=
 rm -f "$FSUIPC_MEMORY"
 if [ "$2" != "nosim" ]; then
-  # Mono names a process after its runtime's file, so the runtime runs as a copy named Prepar3D.
-  cp "$(readlink -f "$(command -v mono)")" "$state/Prepar3D"
   (cd "$root/bin" && exec "$state/Prepar3D" Prepar3D.exe ${2:+"$(realpath "$OLDPWD/$2" 2>/dev/null || echo "$2")"}) &
   sim=$!
 fi

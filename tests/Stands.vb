@@ -32,7 +32,6 @@ Public Class Stands
         Environment.SetEnvironmentVariable("https_proxy", "http://127.0.0.1:" & port)
         Environment.SetEnvironmentVariable("STATE", State)
         Shell("bash", Path.Combine(root, "stubs", "run.sh") & " --setup", root).WaitForExit()
-        Shell("bash", "-c 'cp ""$(readlink -f ""$(command -v mono)"")"" ""$STATE/Prepar3D""'", root).WaitForExit()
         Server = Shell("mono", String.Join(" ", "Server.exe", port, Q(Data), Q(State), Q(Path.Combine(State, "ivao.pfx"))), Bin)
         Dim up As Boolean = False
         For i As Integer = 1 To 100
