@@ -122,6 +122,25 @@ Public Class IxteZoRules
     End Sub
 
     <Test>
+    Public Sub NotMoving_StopsOnTheGroundAfter600TicksInOnePlace_NotAfterMovingOn()
+        TakeOff()
+        Tick(11)
+        Position(LIRU_LAT, LIRU_LON)
+        Poke(Of Short)(&H366, 1)
+        Poke(Of Short)(&H842, 40)
+        Speed(0)
+        Log.StopCount = 599
+        Tick()
+        Assert.That(Tracker.logStopped, [Is].False)
+        ' The 30th tick takes this position as the last one; the aircraft stays there.
+        Log.TickCount = 29
+        Tick()
+        Log.StopCount = 599
+        Tick()
+        StringAssert.Contains("-Log stopped!", Messages())
+    End Sub
+
+    <Test>
     Public Sub Distances_AreGreatCircleNauticalMiles()
         Assert.That(Log.getDistance(LIRF_LAT, LIRF_LON, LIRU_LAT, LIRU_LON), [Is].EqualTo(14.756).Within(0.01))
         Assert.That(TourGest.Funzioni.CalcolaDistanza(LIRF_LAT, LIRF_LON, LIRU_LAT, LIRU_LON), [Is].EqualTo(14.763).Within(0.01))
@@ -174,8 +193,13 @@ Public Class IxteZoRules
             IO.File.WriteAllText(file, "X320250320715")
             Log.SetSeasonDateTime()
             Assert.That({Peek(Of Short)(&H248), Peek(Of Short)(&H240), Peek(Of Short)(&H23E), Peek(Of Byte)(&H23B), Peek(Of Byte)(&H239)}, [Is].EqualTo({3, 2025, 32, 7, 15}))
+            ' Local hours less the zone offset (0x0246, minutes) wrap round midnight.
+            Poke(Of Short)(&H246, 480)
+            Log.SetSeasonDateTime()
+            Assert.That(Peek(Of Byte)(&H23B), [Is].EqualTo(23))
         Finally
             IO.File.WriteAllText(file, original)
+            Poke(Of Short)(&H246, 0)
         End Try
     End Sub
 
@@ -189,7 +213,7 @@ Public Class IxteZoRules
     End Sub
 
     <Test>
-    Public Sub VaPirep_PadsShortNumbers_SaysWhenNoFpl_CountsFlightTimeAcrossMidnight()
+    Public Sub VaPirep_PadsShortNumbers_SaysWhenNoFpl_CountsFlightTimeAcrossMidnight_RefusesTimesThatAreNotNumbers()
         Tracker.lblCallsign.Text = "I-ZEN2"
         Raise(Tracker, "btnOpenVApirep_Click")
         Dim va As Pirep_VA = IxteZo.My.MyProject.Forms.Pirep_VA
@@ -208,6 +232,14 @@ Public Class IxteZoRules
         Next
         Dim sent As String() = Stands.Stored("instrkpirep.txt").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
         Assert.That(sent.Skip(sent.Length - 3).Select(Function(l) Split(Split(l, "&fldu=")(1), "&")(0)), [Is].EqualTo({"30", "30", "105"}))
+        va.hdeptime.Text = "1O"
+        va.Show()
+        va.sendfpl.PerformClick()
+        Assert.That(Texts.Last(), [Is].EqualTo("Inserisci i dati mancanti"))
+        ' A callsign the tracker doesn't know: the reply holds no "&".
+        Tracker.lblCallsign.Text = "I-ZEN9"
+        Raise(Tracker, "btnOpenVApirep_Click")
+        Assert.That({va.va_cs.Text, va.vid_ivao.Text}, [Is].EqualTo({"ZENVATRO0", ""}))
         va.Hide()
     End Sub
 End Class

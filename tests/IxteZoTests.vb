@@ -150,9 +150,14 @@ Public Class IxteZoJobs
         Try
             Connect()
             Assert.That(Texts, Has.Member("SIM NOT RUNNING" & vbNewLine))
+            ' Each tick without the simulator counts; a third one would close the program.
+            Tick(2)
+            Assert.That(LostTicks(), [Is].EqualTo(2))
         Finally
             Stands.StartSim()
         End Try
+        Tick()
+        Assert.That(LostTicks(), [Is].EqualTo(0))
         Tracker.cbFlightType.Items.Clear()
         Raise(Tracker, "btnConnect_Click")
         Assert.That(Tracker.Timer.Enabled)
@@ -294,6 +299,10 @@ Public Class IxteZoJobs
         Assert.That(started, [Is].Not.Null)
         started.Kill()
     End Sub
+
+    Private Shared Function LostTicks() As Integer
+        Return GetType(Traker).GetField("FSUIPCLostConnection", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Tracker)
+    End Function
 
     Private Shared Function CommandLine(p As Process) As String
         Try

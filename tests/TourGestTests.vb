@@ -79,21 +79,27 @@ Public Class TourGestJobs
 
     <Test>
     Public Sub G3_LegShowsItsDataOrThatItWasFlown()
+        Main.cmbTour.Items.Add("300 * Sicily Tour")
+        Main.cmbTour.SelectedIndex = 2
+        Assert.That(Tours.NumeroTour(), [Is].EqualTo(300))
         Main.cmbTour.SelectedIndex = 0
+        Main.cmbTour.Items.RemoveAt(2)
         Assert.That(Tours.NumeroTour(), [Is].EqualTo(1))
         Assert.That(Main.cmbLegs.Items.Cast(Of String)(), [Is].EqualTo({"1 * 101 * LIRF - LIRU", "2 * 102 * LIRU - LIRA", "3 * 103 * LIRA - LIRF"}))
         Main.btnStartLog.Enabled = False
-        Main.cmbLegs.SelectedIndex = 2
-        Assert.That(Tours.NumeroVolo(), [Is].EqualTo("103"))
-        Assert.That({Main.lblLegTour.Text, Main.lblFltNumTour.Text, Main.lblDepTour.Text, Main.lblArrTour.Text, Main.lblRouteTour.Text, Main.lblRemark.Text},
-                    [Is].EqualTo({"3", "103", "LIRA", "LIRF", "CIA DCT OST", "Back home"}))
-        Assert.That(Main.btnStartLog.Enabled)
-        Pirep.SendPirep("I-ZEN1", "C172", "102", "LIRU", "LIRA", "I-ZEN1-102.txt", "0", "1", "2")
-        Main.btnStartLog.Enabled = False
         Main.cmbLegs.SelectedIndex = 1
-        Assert.That(Texts, Has.Member("Flight already executed"))
+        Assert.That(Texts, Has.Member("Previous leg not flown yet"))
         Assert.That(Main.lblFltNumTour.Text, [Is].Empty)
         Assert.That(Main.btnStartLog.Enabled, [Is].False)
+        Pirep.SendPirep("I-ZEN1", "C172", "101", "LIRF", "LIRU", "I-ZEN1-101.txt", "0", "1", "1")
+        Main.cmbLegs.SelectedIndex = 0
+        Assert.That(Texts, Has.Member("Flight already executed"))
+        Assert.That(Main.btnStartLog.Enabled, [Is].False)
+        Main.cmbLegs.SelectedIndex = 1
+        Assert.That(Tours.NumeroVolo(), [Is].EqualTo("102"))
+        Assert.That({Main.lblLegTour.Text, Main.lblFltNumTour.Text, Main.lblDepTour.Text, Main.lblArrTour.Text, Main.lblRouteTour.Text, Main.lblRemark.Text},
+                    [Is].EqualTo({"2", "102", "LIRU", "LIRA", "URB DCT CIA", "Short hop"}))
+        Assert.That(Main.btnStartLog.Enabled)
     End Sub
 
     <Test>
@@ -115,6 +121,12 @@ Public Class TourGestJobs
         Assert.That(Main.TmrAcars.Interval, [Is].EqualTo(5000))
         Assert.That(Main.cmbTour.Enabled Or Main.btnStartLog.Enabled Or Main.TmrAcars.Enabled, [Is].False)
         Assert.That(Main.btnSendLog.Enabled)
+        ' A sample with no earlier position adds no distance.
+        Dim flown As Double = TourGest.Tracker.Distanza
+        TourGest.Tracker.LastLat = 0
+        TourGest.Tracker.LastLon = 0
+        TourGest.Tracker.ScriviTraccia()
+        Assert.That(TourGest.Tracker.Distanza, [Is].EqualTo(flown))
         Poke(Of Long)(&H570, 500L << 32)
         Raise(Main, "TmrAcars_Tick")
         Assert.That(Main.TmrAcars.Interval, [Is].EqualTo(2000))
@@ -124,14 +136,14 @@ Public Class TourGestJobs
     <Test>
     Public Sub G5_SendLogFilesThePirepAndUploadsTheTrack()
         Poke(Of String)(&H3D00, "Cessna Skyhawk 172SP")
-        Dim track As String = LogLeg(1, 1)
+        Dim track As String = LogLeg(0, 1)
         Dim name As String = Path.GetFileName(TourGest.Tracker.TrackFile.Replace("\", "/"))
-        StringAssert.StartsWith("I-ZEN1-202-", name)
+        StringAssert.StartsWith("I-ZEN1-102-", name)
         Main.btnSendLog.PerformClick()
         Assert.That(Texts, [Is].EqualTo({"Pirep Filed", "File submitted successfully"}))
         Assert.That(File.Exists(TourGest.Tracker.TrackFile), [Is].False)
         Assert.That(File.ReadAllText(Path.Combine(Stands.State, "tracks", name)), [Is].EqualTo(track))
-        StringAssert.Contains(String.Join(vbTab, "I-ZEN1", "202", Date.Today.ToString("yyyy-MM-dd"), "Cessna Skyhawk 172SP", name, "LIPH", "LIPX", "", "0", "", "2", "2"), Stands.Stored("pireps.txt"))
+        StringAssert.Contains(String.Join(vbTab, "I-ZEN1", "102", Date.Today.ToString("yyyy-MM-dd"), "Cessna Skyhawk 172SP", name, "LIRU", "LIRA", "", "0", "", "1", "2"), Stands.Stored("pireps.txt"))
         Assert.That(Main.cmbTour.Enabled And Main.cmbLegs.Enabled And Not Main.btnSendLog.Enabled)
     End Sub
 

@@ -260,7 +260,7 @@ Public Class Funzioni
         Try
             http_arg = myWebClient.DownloadString("http://www.flightlog.example/ovtlog/getICAO.php?" & http_arg)
         Catch exc As Exception
-
+            http_arg = "!NOTHING!"
             If Not argument = "NEAR" Then
                 MsgBox("Error fetching ICAO code! Check you internet connection or contact the staff!")
                 End
@@ -297,6 +297,7 @@ Public Class Funzioni
     End Function
     ' Start Log
     Sub StartLog()
+        Traker.LblDeparture.Text = ""
         GetIcao("DEP")
         If Not Traker.LblDeparture.Text = "" Then
             IvaoAircraftName = ""
@@ -399,7 +400,7 @@ Public Class Funzioni
             Fsuipc_FSTODAY = Mid(SeasonDateTime, 7, 3)
             SimDateHours = Mid(SeasonDateTime, 10, 2)
             SimDateMinutes = Mid(SeasonDateTime, 12, 2)
-            Fsuipc_FSHHUTC = SimDateHours - Fsuipc_OFSLOCT
+            Fsuipc_FSHHUTC = (SimDateHours - Fsuipc_OFSLOCT + 24) Mod 24
             Fsuipc_FSMINUS = SimDateMinutes
             ' Check for invalid data
             fs.Close()
@@ -426,7 +427,7 @@ Public Class Funzioni
             End If
             If Not SimDateHours = 99 Then
                 fs.Open()
-                Traker.Fsuipc_FSHHUTC.Value = SimDateHours
+                Traker.Fsuipc_FSHHUTC.Value = Fsuipc_FSHHUTC
                 fs.Process()
                 fs.Close()
                 TimeChanged = True
@@ -671,7 +672,7 @@ Public Class Funzioni
     ' check if is not moving
     Function CheckIsNotMovingConditions() As Boolean
         CheckIsNotMovingConditions = False
-        If Math.Round(startLat, MidpointRounding.AwayFromZero) = Math.Round(currLat, MidpointRounding.AwayFromZero) And Math.Round(startLon, MidpointRounding.AwayFromZero) = Math.Round(currLon, MidpointRounding.AwayFromZero) Then
+        If Math.Round(startLat, 3, MidpointRounding.AwayFromZero) = Math.Round(currLat, 3, MidpointRounding.AwayFromZero) And Math.Round(startLon, 3, MidpointRounding.AwayFromZero) = Math.Round(currLon, 3, MidpointRounding.AwayFromZero) Then
             StopCount = StopCount + 1
             If StopCount >= 600 Then
                 StopCount = 600
@@ -708,6 +709,7 @@ Public Class Funzioni
         Dim span1 As TimeSpan = TimeSpan.Parse(Traker.Str_landtime)
         Dim span2 As TimeSpan = TimeSpan.Parse(Traker.Str_tofftime)
         Dim resultSpan As TimeSpan = span1.Subtract(span2)
+        If resultSpan < TimeSpan.Zero Then resultSpan = resultSpan.Add(TimeSpan.FromDays(1))
         Pirep_VA.enroute.Text = resultSpan.ToString()
         My.Computer.Audio.Play(My.Resources._Stop, AudioPlayMode.Background)
         Traker.logStopped = True
@@ -984,7 +986,7 @@ Public Class Funzioni
         groundSpeed = Math.Round((Fsuipc_GSPEED >> 16) * 3600 / 1852)
         verticalSpeed = Math.Round(-(Fsuipc_VSPEED * 3.28084))
         RadarAltitude = Math.Round(Fsuipc_RADAR_ALTITUDE >> 16)
-        wdir = Math.Round(wdir * 360 / 65520)
+        wdir = Math.Round(wdir)
         magvar = Math.Round(magvar * 360 / 65520)
         ias = Math.Round(Fsuipc_IAS / 128)
 
@@ -1024,10 +1026,10 @@ Public Class Funzioni
             ADF1bText = Hex(Fsuipc_ADF1b)
             GetIcao("NEAR")
             If Traker.FS9running = True Then
-                DebugArgument = "Callsign=" + Traker.lblCallsign.Text + "&Aircraft" + System.Net.WebUtility.UrlEncode(AircraftName) + "&FSVersio=FS9"
+                DebugArgument = "Callsign=" + Traker.lblCallsign.Text + "&Aircraft=" + System.Net.WebUtility.UrlEncode(AircraftName) + "&FSVersio=FS9"
             End If
             If Traker.FSXrunning = True Then
-                DebugArgument = "Callsign=" + Traker.lblCallsign.Text + "&Aircraft" + System.Net.WebUtility.UrlEncode(AircraftName) + "&FSVersio=FS9"
+                DebugArgument = "Callsign=" + Traker.lblCallsign.Text + "&Aircraft=" + System.Net.WebUtility.UrlEncode(AircraftName) + "&FSVersio=FSX"
             End If
             If Traker.P3Drunning = True Then
                 DebugArgument = "Callsign=" + Traker.lblCallsign.Text + "&Aircraft=" + System.Net.WebUtility.UrlEncode(AircraftName) + "&FSVersio=P3D"
@@ -1035,7 +1037,10 @@ Public Class Funzioni
             If Traker.XPLrunning = True Then
                 DebugArgument = "Callsign=" + Traker.lblCallsign.Text + "&Aircraft=" + System.Net.WebUtility.UrlEncode(AircraftName) + "&FSVersio=XPL"
             End If
-            DebugArgument = "Callsign=" + Traker.lblCallsign.Text + "&Aircraft=" + System.Net.WebUtility.UrlEncode(AircraftName) + "&FlightType=" + Traker.cbFlightType.Text + "&Departure=" + Traker.LblDeparture.Text + "&Arrival=" + Traker.LblArrival.Text + "&Distance=" + Traker.LblDistance.Text + "&Time=" + Traker.LblTime.Text + ":00" + "&FSver=P3D" + "&Debug=" + System.Net.WebUtility.UrlEncode(frmDebug.strDebug)
+            If Traker.MSFSrunning = True Then
+                DebugArgument = "Callsign=" + Traker.lblCallsign.Text + "&Aircraft=" + System.Net.WebUtility.UrlEncode(AircraftName) + "&FSVersio=MFS"
+            End If
+            DebugArgument += "&FlightType=" + Traker.cbFlightType.Text + "&Departure=" + Traker.LblDeparture.Text + "&Arrival=" + Traker.LblArrival.Text + "&Distance=" + Traker.LblDistance.Text + "&Time=" + Traker.LblTime.Text + ":00" + "&Debug=" + System.Net.WebUtility.UrlEncode(frmDebug.strDebug)
 
 
             DebugArgument += "&Engines=" & enginenumber.ToString & "&Altitude=" & currAlt.ToString & "&IAS=" & ias.ToString

@@ -51,6 +51,8 @@ Public Class Pirep_VA
             CountBytesIvao = stringStreamIvao.Read(zenvatro_buf, 0, 255)
         End While
         responseData = zenvatro_strContent.ToString()
+        stringStreamIvao.Close()
+        ResponseIvao.Close()
 
         found = InStr(responseData, va_cs.Text)
         If found > 0 Then
@@ -114,7 +116,7 @@ Public Class Pirep_VA
 
     Private Sub sendfpl_Click(sender As Object, e As EventArgs) Handles sendfpl.Click
 
-        If dep.Text = "" Or arr.Text = "" Or hdeptime.Text = "" Or mdeptime.Text = "" Or hlandtime.Text = "" Or mlandtime.Text = "" Or route.Text = "" Then
+        If dep.Text = "" Or arr.Text = "" Or Not Integer.TryParse(hdeptime.Text, Nothing) Or Not Integer.TryParse(mdeptime.Text, Nothing) Or Not Integer.TryParse(hlandtime.Text, Nothing) Or Not Integer.TryParse(mlandtime.Text, Nothing) Or route.Text = "" Then
             MsgBox("Inserisci i dati mancanti")
         Else
 
@@ -147,10 +149,10 @@ Public Class Pirep_VA
                 flight_time = (time_total1 + 1440) - time_total2
             End If
 
-            qString = "VA_cs=" & va_cs.Text & "&VID=" & vid_ivao.Text & "&fr=" & flrules.Text & "&ac=" & ac.Text & "&tas=" & tas.Text & "&fl=" & fl.Text
-            qString = qString & "&DepIcao=" & dep.Text & "&ArrIcao=" & arr.Text & "&AltIcao=" & alt.Text & "&LandIcao=" & landed.Text & "&toH=" & h_time & "&toM=" & m_time
-            qString = qString & "&landH=" & h_ldtime & "&landM=" & m_ldtime & "&fldu=" & flight_time.ToString & "&dist=" & distance.Text & "&fuel=" & fuel.Text & "&unit=" & unit.Text
-            qString = qString & "&route=" & route.Text & "&type=" & "" & "&lrate=" & landingrate.Text & "&Data=" + dof.Value.ToString("dd-MM-yyyy")
+            qString = "VA_cs=" & WebUtility.UrlEncode(va_cs.Text) & "&VID=" & WebUtility.UrlEncode(vid_ivao.Text) & "&fr=" & WebUtility.UrlEncode(flrules.Text) & "&ac=" & WebUtility.UrlEncode(ac.Text) & "&tas=" & WebUtility.UrlEncode(tas.Text) & "&fl=" & WebUtility.UrlEncode(fl.Text)
+            qString = qString & "&DepIcao=" & WebUtility.UrlEncode(dep.Text) & "&ArrIcao=" & WebUtility.UrlEncode(arr.Text) & "&AltIcao=" & WebUtility.UrlEncode(alt.Text) & "&LandIcao=" & WebUtility.UrlEncode(landed.Text) & "&toH=" & WebUtility.UrlEncode(h_time) & "&toM=" & WebUtility.UrlEncode(m_time)
+            qString = qString & "&landH=" & WebUtility.UrlEncode(h_ldtime) & "&landM=" & WebUtility.UrlEncode(m_ldtime) & "&fldu=" & flight_time.ToString & "&dist=" & WebUtility.UrlEncode(distance.Text) & "&fuel=" & WebUtility.UrlEncode(fuel.Text) & "&unit=" & WebUtility.UrlEncode(unit.Text)
+            qString = qString & "&route=" & WebUtility.UrlEncode(route.Text) & "&type=" & "" & "&lrate=" & WebUtility.UrlEncode(landingrate.Text) & "&Data=" + dof.Value.ToString("dd-MM-yyyy")
 
             Dim req As HttpWebRequest = DirectCast(HttpWebRequest.Create("http://www.pirep-host.example/AdminVA/" & "instrkpirep.php?" & qString), HttpWebRequest)
             Dim resp As HttpWebResponse
@@ -165,6 +167,8 @@ Public Class Pirep_VA
                 resp.Close()
             Catch ex As Exception
                 MsgBox("Error sending VA pirep! Check you internet connection and retry!" & vbNewLine)
+            Finally
+                If resp IsNot Nothing Then resp.Close()
             End Try
 
 

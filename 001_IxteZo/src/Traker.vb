@@ -193,6 +193,7 @@ Public Class Traker
         If NumberToCheck > 1 Then
             MessageBox.Show("2 OR MORE SIM RUNNING PLEASE RUN ONLY ONE" + vbNewLine)
             btnConnect.Visible = True
+            Exit Sub
         End If
 
         ' This Open is a probe and is closed in both branches, so this handler leaves no
@@ -212,6 +213,7 @@ Public Class Traker
             MsgBox("FSUIPC or XPUIPC not detected" + vbNewLine)
             Fsuipc.Close()
             btnConnect.Visible = True
+            Exit Sub
         End If
         Funzione.GetEventsType()
         logStarted = False
@@ -244,7 +246,7 @@ Public Class Traker
 
     Private Sub btnOpenVApirep_Click(sender As Object, e As EventArgs) Handles btnOpenVApirep.Click
         ' The reply is split on "&": the first field is the callsign number, the second the IVAO
-        ' id, so it must hold at least one "&" or spl(1) is out of range.
+        ' id, left empty when the reply holds no "&".
         Dim reqt As WebRequest = WebRequest.Create("http://tracker.example/log/GetCStracker.php")
         reqt.Method = "POST"
         Dim requestbody As String = "ICAO=" + lblCallsign.Text
@@ -269,7 +271,7 @@ Public Class Traker
         If Len(spl(0)) < 4 Then spl(0) = "0" + spl(0)
         spl(0) = "ZENVATRO" + spl(0)
         Pirep_VA.va_cs.Text = spl(0)
-        Pirep_VA.vid_ivao.Text = spl(1)
+        Pirep_VA.vid_ivao.Text = If(spl.Length > 1, spl(1), "")
         Pirep_VA.Show()
         Pirep_VA.GetFPL_Click()
     End Sub
@@ -315,7 +317,7 @@ Public Class Traker
         LblDeparture.Text = ""
         LblArrival.Text = ""
         LblDistance.Text = ""
-        LblTime.Text = "0 nm"
+        LblDistance.Text = "0 nm"
         LblTime.Text = "00:00"
         Funzione.ivapTimeout = 0
         Funzione.IvaoFlight = False
@@ -360,7 +362,7 @@ Public Class Traker
             Timer.Enabled = False
             MsgBox("Connection to FSUIPC lost! ZENVATROLog will now close!")
             End
-        Else
+        ElseIf Fsuipc_return Then
             FSUIPCLostConnection = 0
         End If
 
@@ -396,10 +398,10 @@ LogActivities:
         End If
 
         Funzione.DateTimeCount += 1
-        ' SetSeasonDateTime runs when this counter reaches 20 ticks.
+        ' SetSeasonDateTime runs every 20 ticks.
         If Funzione.DateTimeCount = 20 Then
             Funzione.SetSeasonDateTime()
-            Funzione.FailureCount = 0
+            Funzione.DateTimeCount = 0
         End If
     End Sub
 

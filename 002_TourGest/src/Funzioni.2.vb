@@ -64,7 +64,7 @@ Module Tracker
         latitudine = CDbl(FSuipcData.getlatitude())
         longitudine = CDbl(FSuipcData.getlongitude())
 
-        Distanza += CalcolaDistanza(LastLat, LastLon, latitudine, longitudine)
+        If LastLat <> 0 Or LastLon <> 0 Then Distanza += CalcolaDistanza(LastLat, LastLon, latitudine, longitudine)
 
         LastLat = latitudine
         LastLon = longitudine

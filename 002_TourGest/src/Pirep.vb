@@ -28,6 +28,8 @@ Module Pirep
             If responseFromServer = "OK" Then
 
                 MessageBox.Show("Pirep Filed", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Else
+                MessageBox.Show("Pirep not filed", "Error!", MessageBoxButtons.OK)
             End If
 
 

@@ -30,7 +30,7 @@ Public Class frmMain
         LblTime.Text = " * " & DateTime.Now & " * "
 
         StatusLblPilotId.Text = My.Settings.PilotID
-        StatusLblPilotId.Font = New Font(StatusLblPilotId.Font, FontStyle.Bold)
+        If Not StatusLblPilotId.Font.Bold Then StatusLblPilotId.Font = New Font(StatusLblPilotId.Font, FontStyle.Bold)
 
     End Sub
 
@@ -58,6 +58,12 @@ Public Class frmMain
 
         Tours.srcLeg(Leg)
         Tours.getLastValidate(PilotIcao, LastLeg)
+        ' Past the first leg, the previous leg must have been flown (0 or 1) first.
+        If Tours.LegNum <> "1" And Not (Pilot.Validato = 1 Or Pilot.Validato = 0) Then
+            MessageBox.Show("Previous leg not flown yet", "Attention !!", MessageBoxButtons.OK)
+            Funzioni.SbiancaTour()
+            Exit Sub
+        End If
 
         Dim QueryVolo As String = Leg
         Tours.getLastValidate(PilotIcao, QueryVolo)

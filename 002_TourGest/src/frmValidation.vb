@@ -28,7 +28,7 @@ Public Class frmValidation
 
     Private Sub frmValidation_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
 
-        lblLeg.Text = ""
+        If lblFltNumTour.Text = "" Then lblLeg.Text = ""
         ' Activated runs each time the form regains focus, so the list reloads every time.
         dbGridPirep.Rows.Clear()
         getPireps()
@@ -69,6 +69,9 @@ Public Class frmValidation
 
     Private Sub lblFltNumTour_TextChanged(sender As Object, e As EventArgs) Handles lblFltNumTour.TextChanged
 
+        Tours.TourNum = ""
+        lblLeg.Text = ""
+        lblTourName.Text = ""
         srcLegValidare(lblFltNumTour.Text)
         getTourName(Tours.TourNum)
 

@@ -260,7 +260,7 @@ Module Tours
 
     Function NumeroTour() As Integer
         Dim words As String() = Split(frmMain.cmbTour.SelectedItem, " ")
-        Dim numero As Byte = words(0)
+        Dim numero As Integer = words(0)
         Return numero
 
     End Function
