@@ -111,7 +111,6 @@ Public Class Traker
     Public Funzione As New Funzioni
     Public Fsuipc As New FSUIPC
     Dim rect As Rectangle = Screen.PrimaryScreen.WorkingArea
-    ' new variables
     Dim FSUIPCLostConnection As Integer
     Dim cont As Integer
     ''' <summary>
@@ -153,7 +152,7 @@ Public Class Traker
         xpmenucount = 0
         FSUIPCLostConnection = 0
         cont = 0
-        'Check if FS9 or FSX or P3D or XPKANE is running and UIPC connects
+        'Check if FS9 or FSX or P3D or XPLANE is running and UIPC connects
         FS9running = Funzione.processExists("FS9.exe")
         FSXrunning = Funzione.processExists("FSX.exe")
         P3Drunning = Funzione.processExists("Prepar3D.exe")
@@ -247,31 +246,31 @@ Public Class Traker
     Private Sub btnOpenVApirep_Click(sender As Object, e As EventArgs) Handles btnOpenVApirep.Click
         ' The reply is split on "&": the first field is the callsign number, the second the IVAO
         ' id, left empty when the reply holds no "&".
-        Dim reqt As WebRequest = WebRequest.Create("http://tracker.example/log/GetCStracker.php")
-        reqt.Method = "POST"
-        Dim requestbody As String = "ICAO=" + lblCallsign.Text
-        Dim reqbTe As Byte() = System.Text.Encoding.UTF8.GetBytes(requestbody)
-        reqt.ContentType = "application/x-www-form-urlencoded"
+        Dim request As WebRequest = WebRequest.Create("http://tracker.example/log/GetCStracker.php")
+        request.Method = "POST"
+        Dim requestBody As String = "ICAO=" + lblCallsign.Text
+        Dim requestBytes As Byte() = System.Text.Encoding.UTF8.GetBytes(requestBody)
+        request.ContentType = "application/x-www-form-urlencoded"
         ' The length is the UTF-8 byte count, not the character count, so multi-byte characters in
         ' the callsign still match.
-        reqt.ContentLength = reqbTe.Length
-        Dim reqst As Stream = reqt.GetRequestStream()
-        reqst.Write(reqbTe, 0, reqbTe.Length)
-        reqst.Close()
-        Dim resp As WebResponse = reqt.GetResponse
-        reqst = resp.GetResponseStream
-        Dim resRead = New StreamReader(reqst)
-        Dim stra As String = resRead.ReadToEnd
-        resRead.Close()
-        reqst.Close()
-        resp.Close()
-        Dim spl() As String = Split(stra, "&")
+        request.ContentLength = requestBytes.Length
+        Dim dataStream As Stream = request.GetRequestStream()
+        dataStream.Write(requestBytes, 0, requestBytes.Length)
+        dataStream.Close()
+        Dim response As WebResponse = request.GetResponse
+        dataStream = response.GetResponseStream
+        Dim reader = New StreamReader(dataStream)
+        Dim reply As String = reader.ReadToEnd
+        reader.Close()
+        dataStream.Close()
+        response.Close()
+        Dim fields() As String = Split(reply, "&")
         ' One zero is added only when shorter than 4: "123" becomes "ZENVATRO0123", but "12"
         ' becomes "ZENVATRO012".
-        If Len(spl(0)) < 4 Then spl(0) = "0" + spl(0)
-        spl(0) = "ZENVATRO" + spl(0)
-        Pirep_VA.va_cs.Text = spl(0)
-        Pirep_VA.vid_ivao.Text = If(spl.Length > 1, spl(1), "")
+        If Len(fields(0)) < 4 Then fields(0) = "0" + fields(0)
+        fields(0) = "ZENVATRO" + fields(0)
+        Pirep_VA.va_cs.Text = fields(0)
+        Pirep_VA.vid_ivao.Text = If(fields.Length > 1, fields(1), "")
         Pirep_VA.Show()
         Pirep_VA.GetFPL_Click()
     End Sub
@@ -407,9 +406,7 @@ LogActivities:
 
 
     Private Sub btnCloseClick_Click(sender As Object, e As EventArgs) Handles btnCloseClick.Click
-        ' MsgBox returns a MsgBoxResult, compared here with vbYes.
-        Dim msgboxresult As Integer = MsgBox("Confirm Exit?", MsgBoxStyle.YesNo, "Tracker Exit")
-        If msgboxresult = vbYes Then
+        If MsgBox("Confirm Exit?", MsgBoxStyle.YesNo, "Tracker Exit") = vbYes Then
             Application.Exit()
         End If
     End Sub
