@@ -174,12 +174,12 @@ Public Class Funzioni
 
     Sub GetEventsType()
         Dim events_raw As String
-        Dim event1 As String
+        Dim eventName As String
         Dim i As Integer
-        Dim myWebClient1 As New System.Net.WebClient()
+        Dim myWebClient As New System.Net.WebClient()
         ' get tipi eventi
         Try
-            events_raw = myWebClient1.DownloadString("http://www.flightlog.example/ovtlog/getTipiEventi.php")
+            events_raw = myWebClient.DownloadString("http://www.flightlog.example/ovtlog/getTipiEventi.php")
         Catch exc As Exception
             MsgBox("Error fetching Event List! Check you internet connection or contact the staff!")
             End
@@ -190,10 +190,10 @@ Public Class Funzioni
             Traker.cbFlightType.Items.Add("")
             For i = 0 To Len(events_raw) - 1
                 If events_raw(i) = "$" And i < Len(events_raw) Then
-                    Traker.cbFlightType.Items.Add(Replace(event1, "$", ""))
-                    event1 = ""
+                    Traker.cbFlightType.Items.Add(Replace(eventName, "$", ""))
+                    eventName = ""
                 End If
-                event1 = event1 & events_raw(i)
+                eventName = eventName & events_raw(i)
             Next
         End If
     End Sub
@@ -226,7 +226,6 @@ Public Class Funzioni
         Traker.logAborted = True
         Traker.TxtMessages.AppendText(System.DateTime.Now.ToString("HH:mm") + "-Log aborted :" & reason & vbNewLine)
         ResetLog()
-        Exit Sub
 
     End Sub
     ' Get Distance between Coordinates - Used for Airport Jump Detection
@@ -362,10 +361,8 @@ Public Class Funzioni
         Dim data As Stream
         Dim strm As StreamReader
         Dim fs As New FSUIPC
-        Dim TimeChanged As Boolean
         Dim request As System.Net.HttpWebRequest
         Dim response As System.Net.HttpWebResponse
-        TimeChanged = False
         request = System.Net.WebRequest.Create("http://www.flightlog.example/ovtlog/getSeasonDateTime.php")
         request.UserAgent = "Mozilla/3.0 (compatible;OVTLOG)"
         ' Get Response
@@ -409,35 +406,30 @@ Public Class Funzioni
                 Traker.Fsuipc_FSSEASO.Value = Fsuipc_FSSEASO
                 fs.Process()
                 fs.Close()
-                TimeChanged = True
             End If
             If Not Fsuipc_FSTODAY = 999 Then
                 fs.Open()
                 Traker.Fsuipc_FSTODAY.Value = Fsuipc_FSTODAY
                 fs.Process()
                 fs.Close()
-                TimeChanged = True
             End If
             If Not Fsuipc_FSCYEAR = 9999 Then
                 fs.Open()
                 Traker.Fsuipc_FSCYEAR.Value = Fsuipc_FSCYEAR
                 fs.Process()
                 fs.Close()
-                TimeChanged = True
             End If
             If Not SimDateHours = 99 Then
                 fs.Open()
                 Traker.Fsuipc_FSHHUTC.Value = Fsuipc_FSHHUTC
                 fs.Process()
                 fs.Close()
-                TimeChanged = True
             End If
             If Not SimDateMinutes = 99 Then
                 fs.Open()
                 Traker.Fsuipc_FSMINUS.Value = Fsuipc_FSMINUS
                 fs.Process()
                 fs.Close()
-                TimeChanged = True
             End If
 
         End If
@@ -447,11 +439,6 @@ Public Class Funzioni
     Function CheckInMenu() As Boolean
         CheckInMenu = False
         If Not FS2004Menu = 0 And Traker.logStarted = True And Traker.logStopped = False Then
-            If Traker.XPLrunning = True Then
-                While Traker.xpmenucount < 5
-                    Exit While
-                End While
-            End If
             My.Computer.Audio.Play(My.Resources.Message, AudioPlayMode.Background)
             If StopCountFlying = 0 Then
                 Traker.TxtMessages.AppendText(System.DateTime.Now.ToString("HH:mm") + "Menu detected! You have 2 minutes from now to close it!" & vbNewLine)
@@ -770,12 +757,8 @@ Public Class Funzioni
         Dim ADF1aText As String
         Dim ADF1bText As String
         Dim ap As String
-        Dim myWebClient1 As New System.Net.WebClient()
-        Dim bAircraftName(5) As Short
         Dim bFind As Boolean
         Dim a As Integer
-        Dim b As Integer
-        Dim c As Integer
         Dim IsOpen As Boolean
         Dim DebugArgument As String
         cur_fuel = GetFuelWeight()
@@ -798,8 +781,6 @@ Public Class Funzioni
         mixture4 = 0
         simRate = 0
         a = 0
-        b = 0
-        c = 0
         ' Increase Tickcount
         TickCount += 1
 
@@ -1093,7 +1074,7 @@ Public Class Funzioni
         GetData = IsOpen
 
     End Function
-    ' SendPireo
+    ' SendPirep
 
     Function SendPirep() As Boolean
         Dim result As String
@@ -1103,9 +1084,6 @@ Public Class Funzioni
         StopLog()
         KGTotalFuel = Math.Round(StartFuel - StopFuel)
         Pirep_VA.fuel.Text = KGTotalFuel.ToString
-        If KGTotalFuel < 0 Then
-
-        End If
         Traker.LblTime.Text = Traker.elapsedTime
 
         If Traker.FS9running = True Then
