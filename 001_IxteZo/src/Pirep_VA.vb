@@ -9,10 +9,10 @@ Public Class Pirep_VA
 
     Sub GetFPL_Click() Handles GetFPL.Click
 
-        Dim fpl As String = "https://api.ivao.aero/v2/tracker/whazzup"
+        Dim whazzupUrl As String = "https://api.ivao.aero/v2/tracker/whazzup"
         ' serve per tls 1.2 security
         ServicePointManager.SecurityProtocol = SecurityProtocolType.Ssl3
-        ServicePointManager.SecurityProtocol = DirectCast(3072, SecurityProtocolType)
+        ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
         Dim responseData As String
         Dim found As Integer
         Dim zenvatro_length As Integer
@@ -20,7 +20,7 @@ Public Class Pirep_VA
         Dim scritta As String
         Dim elementi() As String
 
-        Dim RequestIvao As WebRequest = WebRequest.Create(fpl)
+        Dim RequestIvao As WebRequest = WebRequest.Create(whazzupUrl)
 
         ' to place zenvatro data into form
         hdeptime.Text = Traker.t_offh
@@ -72,7 +72,7 @@ Public Class Pirep_VA
                 route.Text = "Fpl not detected ! Check IVAO FPL or conecction"
                 Exit Sub
             End If
-            ' flight tipe
+            ' aircraft
             ac.Text = FplField(elementi, 22)
 
             ' Dep
@@ -82,7 +82,7 @@ Public Class Pirep_VA
             arr.Text = FplField(elementi, 25)
 
             'Alt
-            Alt.Text = FplField(elementi, 26)
+            alt.Text = FplField(elementi, 26)
 
             'Route
             route.Text = FplField(elementi, 28)
