@@ -6,9 +6,8 @@ Module Login
 
 
         Try
-            Dim user() As String
-            Dim postCount As Integer
-            Dim post() As String
+            Dim fields() As String
+            Dim records() As String
 
             Dim Request As WebRequest = WebRequest.Create("http://www.flightclub.example/TourGest/login.php")
             Request.Method = "POST"
@@ -44,20 +43,17 @@ Module Login
 
             ' Records are separated by ";"; an empty entry, such as one left by a trailing ";", is
             ' skipped below.
-            post = Split(responseFromServer, ";")
+            records = Split(responseFromServer, ";")
 
-            For Each txt As String In post
-                postCount = postCount + 1
-                If txt = "" Then
-                    postCount = postCount + 1
-                Else
+            For Each record As String In records
+                If record <> "" Then
                     ' Fields are separated by ":" and at least six are needed because index 5 is
                     ' read. Each non-empty record overwrites the shared values, so the last one
                     ' wins.
-                    user = Split(txt, ":")
-                    Pilot.PilotIcao = user(1)
-                    Pilot.PilotYear = user(2)
-                    Pilot.PilotVA = user(5)
+                    fields = Split(record, ":")
+                    Pilot.PilotIcao = fields(1)
+                    Pilot.PilotYear = fields(2)
+                    Pilot.PilotVA = fields(5)
 
                 End If
             Next
