@@ -25,22 +25,17 @@ Module Login
             dataStream.Close()
             response.Close()
 
-            Dim words As String() = Split(responseFromServer, ";")
+            Dim records As String() = Split(responseFromServer, ";")
 
-            Dim Row As Integer
+            For Each record As String In records
+                If record <> "" Then
 
-            For Each word As String In words
-                Row = Row + 1
-                If word = "" Then
-                    Row = Row + 1
-                Else
-
-                    Dim words1 As String() = Split(word, ":")
-                    Pilot.PilotId = words1(0)
-                    Pilot.PilotIcao = words1(1)
-                    Pilot.PilotYear = words1(2)
-                    Pilot.PilotSurname = words1(3)
-                    Pilot.PilotName = words1(4)
+                    Dim fields As String() = Split(record, ":")
+                    Pilot.PilotId = fields(0)
+                    Pilot.PilotIcao = fields(1)
+                    Pilot.PilotYear = fields(2)
+                    Pilot.PilotSurname = fields(3)
+                    Pilot.PilotName = fields(4)
 
                 End If
 
@@ -81,17 +76,12 @@ Module Login
             dataStream.Close()
             response.Close()
 
-            Dim words As String() = Split(responseFromServer, ";")
-            Dim Row As Integer
+            Dim records As String() = Split(responseFromServer, ";")
+            For Each record As String In records
+                If record <> "" Then
 
-            For Each word As String In words
-                Row = Row + 1
-                If word = "" Then
-                    Row = Row + 1
-                Else
-
-                    Dim words1 As String() = Split(word, ":")
-                    Pilot.PilotLevel = words1(1)
+                    Dim fields As String() = Split(record, ":")
+                    Pilot.PilotLevel = fields(1)
                 End If
             Next
 

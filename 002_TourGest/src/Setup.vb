@@ -31,21 +31,16 @@ Module Setup
             dataStream.Close()
             response.Close()
 
-            Dim words As String() = Split(responseFromServer, ";")
+            Dim records As String() = Split(responseFromServer, ";")
 
-            Dim Row As Integer
+            For Each record As String In records
+                If record <> "" Then
 
-            For Each word As String In words
-                Row = Row + 1
-                If word = "" Then
-                    Row = Row + 1
-                Else
-
-                    Dim words1 As String() = Split(word, ":")
-                    TransitionAltitude = words1(2)
-                    TimeBelow = words1(3)
-                    TimeAbove = words1(4)
-                    Website = words1(1)
+                    Dim fields As String() = Split(record, ":")
+                    TransitionAltitude = fields(2)
+                    TimeBelow = fields(3)
+                    TimeAbove = fields(4)
+                    Website = fields(1)
 
                 End If
 

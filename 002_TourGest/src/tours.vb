@@ -32,19 +32,14 @@ Module Tours
 
             End If
 
-            Dim words As String() = Split(responseFromServer, ";")
+            Dim records As String() = Split(responseFromServer, ";")
 
-            Dim Row As Integer
+            For Each record As String In records
+                If record <> "" Then
 
-            For Each word As String In words
-                Row = Row + 1
-                If word = "" Then
-                    Row = Row + 1
-                Else
+                    Dim fields As String() = Split(record, ":")
 
-                    Dim words1 As String() = Split(word, ":")
-
-                    frmMain.cmbTour.Items.Add(words1(0) + " * " + words1(1))
+                    frmMain.cmbTour.Items.Add(fields(0) + " * " + fields(1))
 
                 End If
 
@@ -80,19 +75,14 @@ Module Tours
             dataStream.Close()
             response.Close()
 
-            Dim words As String() = Split(responseFromServer, ";")
+            Dim records As String() = Split(responseFromServer, ";")
 
-            Dim Row As Integer
+            For Each record As String In records
+                If record <> "" Then
 
-            For Each word As String In words
-                Row = Row + 1
-                If word = "" Then
-                    Row = Row + 1
-                Else
+                    Dim fields As String() = Split(record, ":")
 
-                    Dim words1 As String() = Split(word, ":")
-
-                    frmMain.cmbLegs.Items.Add(words1(0) + " * " + words1(1) + " * " + words1(2) + " - " + words1(3))
+                    frmMain.cmbLegs.Items.Add(fields(0) + " * " + fields(1) + " * " + fields(2) + " - " + fields(3))
 
                 End If
 
@@ -128,25 +118,20 @@ Module Tours
             dataStream.Close()
             response.Close()
 
-            Dim words As String() = Split(responseFromServer, ";")
+            Dim records As String() = Split(responseFromServer, ";")
 
-            Dim Row As Integer
+            For Each record As String In records
+                If record <> "" Then
 
-            For Each word As String In words
-                Row = Row + 1
-                If word = "" Then
-                    Row = Row + 1
-                Else
-
-                    Dim words1 As String() = Split(word, ":")
-                    TourNum = words1(0)
-                    LegNum = words1(1)
-                    frmMain.lblLegTour.Text = words1(1)
-                    frmMain.lblFltNumTour.Text = words1(2)
-                    frmMain.lblDepTour.Text = words1(3)
-                    frmMain.lblArrTour.Text = words1(4)
-                    frmMain.lblRouteTour.Text = words1(5)
-                    frmMain.lblRemark.Text = words1(6)
+                    Dim fields As String() = Split(record, ":")
+                    TourNum = fields(0)
+                    LegNum = fields(1)
+                    frmMain.lblLegTour.Text = fields(1)
+                    frmMain.lblFltNumTour.Text = fields(2)
+                    frmMain.lblDepTour.Text = fields(3)
+                    frmMain.lblArrTour.Text = fields(4)
+                    frmMain.lblRouteTour.Text = fields(5)
+                    frmMain.lblRemark.Text = fields(6)
 
 
                 End If
@@ -184,18 +169,13 @@ Module Tours
             dataStream.Close()
             response.Close()
 
-            Dim words As String() = Split(responseFromServer, ";")
+            Dim records As String() = Split(responseFromServer, ";")
 
-            Dim Row As Integer
+            For Each record As String In records
+                If record <> "" Then
 
-            For Each word As String In words
-                Row = Row + 1
-                If word = "" Then
-                    Row = Row + 1
-                Else
-
-                    Dim words1 As String() = Split(word, ":")
-                    frmValidation.lblTourName.Text = words1(1)
+                    Dim fields As String() = Split(record, ":")
+                    frmValidation.lblTourName.Text = fields(1)
 
                 End If
 
@@ -230,20 +210,15 @@ Module Tours
             dataStream.Close()
             response.Close()
 
-            Dim words As String() = Split(responseFromServer, ";")
+            Dim records As String() = Split(responseFromServer, ";")
 
-            Dim Row As Integer
+            For Each record As String In records
+                If record <> "" Then
 
-            For Each word As String In words
-                Row = Row + 1
-                If word = "" Then
-                    Row = Row + 1
-                Else
+                    Dim fields As String() = Split(record, ":")
+                    TourNum = fields(0)
 
-                    Dim words1 As String() = Split(word, ":")
-                    TourNum = words1(0)
-
-                    frmValidation.lblLeg.Text = words1(1)
+                    frmValidation.lblLeg.Text = fields(1)
 
 
                 End If
@@ -260,15 +235,13 @@ Module Tours
 
     Function NumeroTour() As Integer
         Dim words As String() = Split(frmMain.cmbTour.SelectedItem, " ")
-        Dim numero As Integer = words(0)
-        Return numero
+        Return words(0)
 
     End Function
 
     Function NumeroVolo() As String
         Dim words As String() = Split(frmMain.cmbLegs.SelectedItem, " ")
-        NumeroVolo = words(2)
-        Return NumeroVolo
+        Return words(2)
 
     End Function
 
@@ -302,19 +275,14 @@ Module Tours
             dataStream.Close()
             response.Close()
 
-            Dim words As String() = Split(responseFromServer, ";")
+            Dim records As String() = Split(responseFromServer, ";")
 
-            Dim Row As Integer
+            For Each record As String In records
+                If record <> "" Then
 
-            For Each word As String In words
-                Row = Row + 1
-                If word = "" Then
-                    Row = Row + 1
-                Else
-
-                    Dim words1 As String() = Split(word, ":")
-                    Pilot.VoloNumero = words1(0)
-                    Pilot.Validato = words1(1)
+                    Dim fields As String() = Split(record, ":")
+                    Pilot.VoloNumero = fields(0)
+                    Pilot.Validato = fields(1)
 
                 End If
 
