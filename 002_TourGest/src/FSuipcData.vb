@@ -1,7 +1,7 @@
 Imports FSUIPC
 
 Module FSuipcData
-    Public FSConectionStatus As Object
+    Public FSConnectionStatus As Object
 
     Public TrueAirSpeed As New FSUIPC.Offset(Of Integer)(&H2B8)
     Public Altitude As New FSUIPC.Offset(Of Long)(&H570)
@@ -17,9 +17,9 @@ Module FSuipcData
             frmMain.FsUipcStatuslbl.ForeColor = Color.White
             frmMain.FsUipcStatuslbl.Text = " Fsuipc Connected "
             frmMain.FsUipcStatuslbl.BackColor = Color.Green
-            FSConectionStatus = "1"
+            FSConnectionStatus = "1"
         Catch ex As Exception
-            FSConectionStatus = "0"
+            FSConnectionStatus = "0"
             FSUIPCConnection.Close()
             frmMain.FsUipcStatuslbl.ForeColor = Color.White
             frmMain.FsUipcStatuslbl.Text = " Fsuipc Disconnected "
@@ -31,18 +31,18 @@ Module FSuipcData
         Try
 
 
-            If FSConectionStatus = "1" Then
+            If FSConnectionStatus = "1" Then
 
                 FSUIPCConnection.Process()
                 frmMain.lblAircraft.Text = getairplaneused()
 
             Else
                 FSUIPCConnection.Open()
-                FSConectionStatus = "1"
+                FSConnectionStatus = "1"
 
             End If
         Catch ex As Exception
-            FSConectionStatus = "0"
+            FSConnectionStatus = "0"
             FSUIPCConnection.Close()
         End Try
 
@@ -50,31 +50,27 @@ Module FSuipcData
 
     Public Function getaltitude()
 
-        Dim altituter As Integer = CInt((Altitude.Value * 3.28084) / 4294967296)
-        Return altituter
+        Return CInt((Altitude.Value * 3.28084) / 4294967296)
 
     End Function
 
 
     Public Function getTrueAirSpeed()
 
-        Dim TrueAir As Integer = CInt(TrueAirSpeed.Value / 128)
-        Return TrueAir
+        Return CInt(TrueAirSpeed.Value / 128)
 
     End Function
 
 
     Public Function getlatitude()
 
-        Dim latitud As Double = (Latitude.Value * 90) / 4.2957189152768E+16
-        Return latitud
+        Return (Latitude.Value * 90) / 4.2957189152768E+16
 
     End Function
 
     Public Function getlongitude()
 
-        Dim longitudine As Double = (Longitude.Value * 360.0) / 1.8446744073709552E+19
-        Return longitudine
+        Return (Longitude.Value * 360.0) / 1.8446744073709552E+19
 
     End Function
 

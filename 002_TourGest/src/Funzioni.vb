@@ -17,8 +17,7 @@ Module Funzioni
 
         Dim a As Double = Math.Sin(dLat / 2) * Math.Sin(dLat / 2) + Math.Cos(toRadian(Lat1)) * Math.Cos(toRadian(Lat2)) * Math.Sin(dLon / 2) * Math.Sin(dLon / 2)
         Dim c As Double = 2 * Math.Asin(Math.Min(1, Math.Sqrt(a)))
-        Dim d As Double = 3440 * c
-        Return d
+        Return 3440 * c
 
     End Function
 

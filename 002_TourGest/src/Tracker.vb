@@ -19,8 +19,7 @@ Module Tracker
 
 
     Public Function TrackName()
-        Dim FileTrk = System.IO.Path.GetTempPath & "ZENVATROTourTrack\" & My.Settings.PilotID & "-" & frmMain.lblFltNumTour.Text & "-" & ymd & "-" & Orario & ".txt"
-        Return FileTrk
+        Return System.IO.Path.GetTempPath & "ZENVATROTourTrack\" & My.Settings.PilotID & "-" & frmMain.lblFltNumTour.Text & "-" & ymd & "-" & Orario & ".txt"
     End Function
 
     Public TrackFile As String
@@ -28,12 +27,7 @@ Module Tracker
         Dim LogDir As New DirectoryInfo(Path.GetTempPath & "\ZENVATROTourTrack")
         Try
             If LogDir.Exists Then
-                Dim LogRiempito = My.Computer.FileSystem.FileExists(logname)
-                If LogRiempito = False Then
-                    My.Computer.FileSystem.WriteAllText(logname, "", False)
-                ElseIf LogRiempito = True Then
-                    My.Computer.FileSystem.WriteAllText(logname, String.Empty, False)
-                End If
+                My.Computer.FileSystem.WriteAllText(logname, "", False)
             End If
             LogDir.Create()
 
@@ -61,8 +55,8 @@ Module Tracker
 
         ' Distanza
 
-        latitudine = CDbl(FSuipcData.getlatitude())
-        longitudine = CDbl(FSuipcData.getlongitude())
+        latitudine = FSuipcData.getlatitude()
+        longitudine = FSuipcData.getlongitude()
 
         If LastLat <> 0 Or LastLon <> 0 Then Distanza += CalcolaDistanza(LastLat, LastLon, latitudine, longitudine)
 
@@ -82,11 +76,11 @@ Module Tracker
     Public Function SendTrackFile() As Boolean
 
 
-        Dim PU = New Uri("http://www.virtualairline.example/TourGest/trackupload.php")
+        Dim UploadUri = New Uri("http://www.virtualairline.example/TourGest/trackupload.php")
 
         Try
             Using wc = New WebClient
-                wc.UploadFile(PU, TrackFile)
+                wc.UploadFile(UploadUri, TrackFile)
                 MessageBox.Show("File submitted successfully", "", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                 My.Computer.FileSystem.DeleteFile(TrackFile)
             End Using

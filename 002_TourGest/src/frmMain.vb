@@ -50,9 +50,8 @@ Public Class frmMain
         Dim PilotIcao As String = My.Settings.PilotID
         Dim Leg As String = Tours.NumeroVolo()
 
-        Dim LastLeg As String = Leg
         ' Leg "5" gives LastLeg "4". A leg number that isn't numeric throws here.
-        LastLeg = Int(LastLeg - 1)
+        Dim LastLeg As String = Int(Leg - 1)
 
 
 
@@ -65,8 +64,7 @@ Public Class frmMain
             Exit Sub
         End If
 
-        Dim QueryVolo As String = Leg
-        Tours.getLastValidate(PilotIcao, QueryVolo)
+        Tours.getLastValidate(PilotIcao, Leg)
 
         ' Both 0 and 1 count as already flown. Any other value enables Start Log.
         If Pilot.Validato = 1 Or Pilot.Validato = 0 Then
@@ -91,11 +89,7 @@ Public Class frmMain
         Try
             Tracker.ScriviTraccia()
         Catch em As Exception
-            Dim strErrore As String
-
-            strErrore = ErrorToString()
-
-            MsgBox(strErrore)
+            MsgBox(ErrorToString())
         End Try
     End Sub
 
@@ -169,7 +163,7 @@ Public Class frmMain
         Dim strAircraft As String
         Dim strStatus As String
         Dim strTrackFile As String
-        Dim FirstPosition As String
+        Dim FirstPosition As Integer
 
         strAircraft = FSuipcData.getairplaneused()
         strStatus = 0
@@ -179,7 +173,7 @@ Public Class frmMain
         ' InStr is 1-based: "C:\Tracks\I-ABC.txt" gives 11, so 10 characters are removed, leaving
         ' "I-ABC.txt". The cut starts at the first "I-" in the whole path. With no "I-", InStr
         ' gives 0 and Remove throws.
-        strTrackFile = Tracker.TrackFile.Remove(0, CInt(FirstPosition - 1))
+        strTrackFile = Tracker.TrackFile.Remove(0, FirstPosition - 1)
 
 
         Pirep.SendPirep(My.Settings.PilotID,
