@@ -12,7 +12,7 @@ Module Validare
             Dim datastream As Stream
 
             Dim pireps As String
-            Dim piresRow() As String
+            Dim pirepsRow() As String
             Dim pirepsCol As String()
 
             'Setup new web request
@@ -49,26 +49,18 @@ Module Validare
                 MessageBox.Show("No Pireps available", "Attention !!", MessageBoxButtons.OK)
             Else
 
-                piresRow = Split(pireps, ";")
+                pirepsRow = Split(pireps, ";")
 
-                Dim cnt As Int32
-
-                For Each rowline In piresRow
-                    cnt += 1
-
-                    If rowline = "" Then
-                        cnt += 1
-
-                    Else
+                For Each rowline In pirepsRow
+                    If rowline <> "" Then
                         pirepsCol = Split(rowline, ":")
                         Griglia()
-                        Dim data1 As DateTime = Convert.ToDateTime(pirepsCol(3))
-                        Dim GiorBonato = data1.ToString("dd-MM-yyyy")
+                        Dim pirepDate As DateTime = Convert.ToDateTime(pirepsCol(3))
                         Dim row(8) As String
                         row(0) = pirepsCol(0)
                         row(1) = pirepsCol(1)
                         row(2) = pirepsCol(2)
-                        row(3) = GiorBonato
+                        row(3) = pirepDate.ToString("dd-MM-yyyy")
                         row(4) = pirepsCol(4)
                         row(5) = pirepsCol(5)
                         row(6) = pirepsCol(6)
@@ -94,7 +86,7 @@ Module Validare
             Dim reader As StreamReader
             Dim datastream As Stream
 
-            Dim pireps As String
+            Dim responseFromServer As String
 
             request = WebRequest.Create("http://www.virtualairline.example/TourGest/pireps.php")
 
@@ -117,12 +109,12 @@ Module Validare
             datastream = response.GetResponseStream()
 
             reader = New StreamReader(datastream)
-            pireps = reader.ReadToEnd()
+            responseFromServer = reader.ReadToEnd()
 
             reader.Close()
             datastream.Close()
             response.Close()
-            If pireps = "OK" Then
+            If responseFromServer = "OK" Then
                 MessageBox.Show("Pirep Updated", "", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             End If
         Catch ex As WebException

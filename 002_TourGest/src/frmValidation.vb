@@ -90,7 +90,6 @@ Public Class frmValidation
         lblFltNumTour.Text = ""
         lblDepTour.Text = ""
         lblArrTour.Text = ""
-        lblTourName.Text = ""
         radAccept.Checked = False
         radReject.Checked = False
         txtNote.Text = ""
