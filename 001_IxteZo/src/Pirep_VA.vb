@@ -164,7 +164,6 @@ Public Class Pirep_VA
                 Dim reader As New StreamReader(respStream)
                 qString = reader.ReadToEnd()
                 reader.Close()
-                resp.Close()
             Catch ex As Exception
                 MsgBox("Error sending VA pirep! Check you internet connection and retry!" & vbNewLine)
             Finally
