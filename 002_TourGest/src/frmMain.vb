@@ -72,8 +72,6 @@ Public Class frmMain
             Funzioni.SbiancaTour()
         Else
 
-            Tours.srcLeg(Leg)
-
             btnStartLog.Enabled = True
 
 
